@@ -1,0 +1,88 @@
+Imports ClassLibrary11
+
+Public Class SuperClockTests
+
+    Private Shared Function Putih(ByVal warna As Color) As Boolean
+        Return warna.R > 200 AndAlso warna.G > 200 AndAlso warna.B > 200
+    End Function
+
+    <Fact>
+    Public Sub AnalogClockDrawsFaceHandsAndPivotEachSecondAtEachSize()
+        For Each ukuran In {(SuperClock.UkuranJam.Large, 376), (SuperClock.UkuranJam.Medium, 282), (SuperClock.UkuranJam.Small, 188)}
+            Using form = Tampilkan("Analog", ukuran.Item1.ToString)
+                Dim clock = Jam(form)
+                Dim skala = ukuran.Item2 / 376
+                Dim t As DateTime
+                ' The second hand, drawn last and dark red, points at the second of the last tick.
+                PompaSampai(Function()
+                                t = Now
+                                Dim detik = Titik(clock, t.Second * 6, 150 * skala)
+                                Return clock.Width = ukuran.Item2 AndAlso detik.R > 100 AndAlso detik.G < 60
+                            End Function)
+                Assert.Equal(New Size(ukuran.Item2, ukuran.Item2), clock.Size)
+                Assert.True(Putih(Titik(clock, 45, 180 * skala)), "face")
+                Assert.False(Putih(Titik(clock, (t.Minute * 60 + t.Second) * 0.1, 120 * skala)), "minute hand")
+                Assert.False(Putih(Titik(clock, t.Hour * 30 + t.Minute * 0.5, 80 * skala)), "hour hand")
+                Assert.Equal(Color.Black.ToArgb, Titik(clock, 0, 0).ToArgb)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DigitalTypeTakesThePlaceOfTheAnalogClockAtItsSize()
+        Using form = Tampilkan("Analog", "Small")
+            Dim clock = Jam(form)
+            clock.Clock_Type = SuperClock.JenisJam.Digital
+            Assert.Null(clock.Controls("Clock1"))
+            Assert.Equal(3, Digital(form).Ukuran)
+            PompaSampai(Function() clock.Size = New Size(156, 106))
+
+            clock.Clock_Type = SuperClock.JenisJam.Analog
+            Assert.Null(clock.Controls("DigitalClock1"))
+            PompaSampai(Function() clock.Size = New Size(188, 188))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomImagesGetMediumAndSmallCopiesAndAreDrawn()
+        Using form = Tampilkan("Analog")
+            Dim clock = Jam(form)
+            clock.Second_Hand_Image = Warna(183, 26, Color.Blue)
+            clock.Minute_Hand_Image = Warna(163, 26, Color.Green)
+            clock.Hour_Hand_Image = Warna(123, 26, Color.Orange)
+            clock.Analog_Clock_Image = Warna(376, 376, Color.Yellow)
+            clock.Pivot_Image = Warna(36, 36, Color.Purple)
+            For Each salinan In {(clock.MediumSecondP, New Size(137, 20), Color.Blue), (clock.SmallSecondP, New Size(92, 13), Color.Blue),
+                                 (clock.MediumMinuteP, New Size(122, 20), Color.Green), (clock.SmallMinuteP, New Size(82, 13), Color.Green),
+                                 (clock.MediumHourP, New Size(92, 20), Color.Orange), (clock.SmallHourP, New Size(62, 13), Color.Orange),
+                                 (clock.MediumBgImageP, New Size(282, 282), Color.Yellow), (clock.SmallBgImageP, New Size(188, 188), Color.Yellow),
+                                 (clock.MediumCenterP, New Size(27, 27), Color.Purple), (clock.SmallCenterP, New Size(18, 18), Color.Purple)}
+                Assert.Equal(salinan.Item2, salinan.Item1.Size)
+                Assert.Equal(salinan.Item3.ToArgb, salinan.Item1.GetPixel(salinan.Item2.Width \ 2, salinan.Item2.Height \ 2).ToArgb)
+            Next
+
+            clock.Clock_Size = SuperClock.UkuranJam.Small
+            PompaSampai(Function() clock.Width = 188 AndAlso Titik(clock, Now.Second * 6, 75).ToArgb = Color.Blue.ToArgb)
+            Assert.Equal(Color.Yellow.ToArgb, Titik(clock, 45, 90).ToArgb)
+            Assert.Equal(Color.Purple.ToArgb, Titik(clock, 0, 0).ToArgb)
+
+            Dim latar = Warna(207, 120, Color.Gray)
+            clock.Digital_Clock_Image = latar
+            clock.Clock_Type = SuperClock.JenisJam.Digital
+            Assert.Same(latar, Digital(form).BackgroundImage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GetTimeAndGetDateGiveTheTimeAndDateNow()
+        Using form = Tampilkan()
+            Dim sebelum = Now
+            Dim waktu = Jam(form).getTime()
+            Dim tanggal = Jam(form).getDate()
+            Dim sesudah = Now
+            Assert.Contains(waktu, {sebelum, sesudah}.Select(Function(t) t.Hour & ":" & t.Minute & ":" & t.Second))
+            Assert.Contains(tanggal, {sebelum, sesudah}.Select(Function(t) t.Day & "/" & t.Month & "/" & t.Year))
+        End Using
+    End Sub
+
+End Class
