@@ -42,4 +42,27 @@ Public Class DigitalClockTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub StopWatchStartsStopsGoesOnAndResets()
+        Using form = Tampilkan("Digital")
+            Dim stopwatch = Bantuan.Digital(form).Controls("StopWatch1")
+            Dim layar = stopwatch.Controls("lblWaktu")
+            Dim mulai = CType(stopwatch.Controls("btnMulai"), Button)
+            mulai.PerformClick()
+            PompaSampai(Function() TimeSpan.Parse(layar.Text) >= TimeSpan.FromSeconds(0.5))
+
+            mulai.PerformClick()
+            Dim berhenti = layar.Text
+            Pompa(300)
+            Assert.Equal(berhenti, layar.Text)
+
+            mulai.PerformClick()
+            Assert.True(TimeSpan.Parse(layar.Text) >= TimeSpan.Parse(berhenti), "goes on from the time it stopped at")
+            PompaSampai(Function() TimeSpan.Parse(layar.Text) > TimeSpan.Parse(berhenti))
+
+            CType(stopwatch.Controls("btnReset"), Button).PerformClick()
+            Assert.Equal("00:00:00.0", layar.Text)
+        End Using
+    End Sub
+
 End Class
