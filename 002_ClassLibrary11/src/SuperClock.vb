@@ -102,7 +102,7 @@ Partial Public Class SuperClock
                                 stepp = stepp + 1
                             End If
                             If stepp = 2 Then
-                                If field = Now.Hour.ToString & ":" & Now.Minute.ToString Then
+                                If field = Now.Hour.ToString("00") & ":" & Now.Minute.ToString("00") Then
                                     stepp = stepp + 1
 
                                 End If
