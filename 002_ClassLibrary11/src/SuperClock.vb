@@ -541,7 +541,7 @@ Partial Public Class SuperClock
 
             ' split file data into array by line breaks
             Dim fileData As String = file.ReadToEnd()
-            fileLines = fileData.Split(ControlChars.CrLf)
+            fileLines = fileData.Split(ControlChars.Cr, ControlChars.Lf)
             file.Close()
 
             ' re-create the file
@@ -551,7 +551,7 @@ Partial Public Class SuperClock
             ' re-write each non-blank line to the file
             For i As Integer = 0 To UBound(fileLines)
                 If fileLines(i).Length > 1 Then
-                    writer.Write(fileLines(i))
+                    writer.WriteLine(fileLines(i))
                     writer.Flush()
                 End If
             Next
