@@ -58,4 +58,19 @@ Module Bantuan
         Return gambar.GetPixel(CInt(pusat + r * Math.Cos(rad)), CInt(pusat + r * Math.Sin(rad)))
     End Function
 
+    ''' <summary>
+    ''' Answers Yes to each message box that opens while messages are pumped, and adds its text
+    ''' to pesan. The text is read from Mono's own message box form.
+    ''' </summary>
+    Function JawabPesan(ByVal pesan As List(Of String)) As Timer
+        Dim penjawab As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler penjawab.Tick, Sub()
+                                      For Each kotak In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+                                          pesan.Add(CStr(kotak.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(kotak)))
+                                          kotak.DialogResult = DialogResult.Yes
+                                      Next
+                                  End Sub
+        Return penjawab
+    End Function
+
 End Module

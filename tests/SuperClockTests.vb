@@ -1,6 +1,11 @@
+Imports System.Globalization
+Imports System.IO
 Imports ClassLibrary11
 
 Public Class SuperClockTests
+
+    ' Under Mono the code's Windows path is this file in the working directory.
+    Private Const Db As String = "C:\SuperClock\db.txt"
 
     Private Shared Function Putih(ByVal warna As Color) As Boolean
         Return warna.R > 200 AndAlso warna.G > 200 AndAlso warna.B > 200
@@ -82,6 +87,79 @@ Public Class SuperClockTests
             Dim sesudah = Now
             Assert.Contains(waktu, {sebelum, sesudah}.Select(Function(t) t.Hour & ":" & t.Minute & ":" & t.Second))
             Assert.Contains(tanggal, {sebelum, sesudah}.Select(Function(t) t.Day & "/" & t.Month & "/" & t.Year))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The event that setEvent stores for the time t.
+    ''' </summary>
+    Private Shared Function Acara(ByVal t As DateTime, ByVal tipe As Integer, ByVal lokasiFile As String, ByVal isi As String) As String
+        Return t.ToString("dd/MM/yyyy;HH:mm", CultureInfo.InvariantCulture) & ";" & tipe & ";" & lokasiFile & ";" & isi
+    End Function
+
+    Private Shared Sub SetEvent(ByVal clock As SuperClock, ByVal t As DateTime, ByVal tipe As Integer, ByVal lokasiFile As String, ByVal isi As String)
+        clock.setEvent(t.ToString("d/M/yyyy", CultureInfo.InvariantCulture), t.ToString("HH:mm", CultureInfo.InvariantCulture), tipe, isi, lokasiFile)
+    End Sub
+
+    ''' <summary>
+    ''' The shutdown commands that the stand-in logged, in order of their text.
+    ''' </summary>
+    Private Shared Function Perintah() As String()
+        If Not File.Exists("host.log") Then Return {}
+        Return File.ReadAllLines("host.log").Where(Function(l) l.StartsWith("shutdown")).OrderBy(Function(l) l).ToArray
+    End Function
+
+    <Fact>
+    Public Sub SetEventPadsAndAppendsGetEventListsClearEventRemoves()
+        File.WriteAllText(Db, "")
+        Using form = Tampilkan()
+            Dim clock = Jam(form)
+            Dim pertama = New DateTime(2099, 3, 5, 9, 5, 0), kedua = New DateTime(2099, 12, 15, 10, 30, 0), ketiga = New DateTime(2099, 12, 31, 23, 59, 0)
+            SetEvent(clock, pertama, 3, "", "satu")
+            SetEvent(clock, kedua, 4, "/tmp/dua.txt", "dua")
+            Assert.Equal({Acara(pertama, 3, "", "satu"), Acara(kedua, 4, "/tmp/dua.txt", "dua")}, clock.getEvent())
+
+            clock.clearEvent(0)
+            SetEvent(clock, ketiga, 3, "", "tiga")
+            Assert.Equal({Acara(kedua, 4, "/tmp/dua.txt", "dua"), Acara(ketiga, 3, "", "tiga")}, clock.getEvent())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EventsFireAtTheirMinuteAndPassedOnesAreRemoved()
+        File.WriteAllText(Db, "")
+        File.Delete("host.log")
+        File.Delete("dibuka.txt")
+        File.WriteAllText("buka.sh", "#!/bin/sh" & vbLf & "echo dibuka > dibuka.txt" & vbLf)
+        Process.Start("chmod", "+x buka.sh").WaitForExit()
+        If Now.Second > 55 Then Threading.Thread.Sleep(5000)
+        Dim nanti = Now.AddHours(1), lewat = Now.AddHours(-1), berikut = Now.AddMinutes(1)
+        Dim pesan As New List(Of String)
+        Using form = Tampilkan(), penjawab = JawabPesan(pesan)
+            Dim clock = Jam(form)
+            SetEvent(clock, nanti, 3, "", "nanti")
+            SetEvent(clock, lewat, 3, "", "lewat")
+            SetEvent(clock, berikut, 4, Path.GetFullPath("buka.sh"), "buka")
+            SetEvent(clock, berikut, 1, "", "mati")
+
+            PompaSampai(Function() pesan.Count = 2 AndAlso File.Exists("dibuka.txt"), 70000)
+            ' The shutdown event asks whether to cancel; the answer Yes runs abort.
+            Assert.Equal({"buka", "Mau dibatalkan?"}, pesan)
+            PompaSampai(Function() Perintah().Length = 2)
+            Assert.Equal({"shutdown -a", "shutdown -s -t 60"}, Perintah())
+            Assert.Equal({Acara(nanti, 3, "", "nanti")}, clock.getEvent())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ShutdownRestartAndAbortRunTheShutdownCommand()
+        File.Delete("host.log")
+        Using form = Tampilkan()
+            Jam(form).shutdown()
+            Jam(form).restart()
+            Jam(form).abort()
+            PompaSampai(Function() Perintah().Length = 3)
+            Assert.Equal({"shutdown -a", "shutdown -r -t 60", "shutdown -s -t 60"}, Perintah())
         End Using
     End Sub
 
