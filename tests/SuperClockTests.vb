@@ -97,7 +97,7 @@ Public Class SuperClockTests
         Return t.ToString("dd/MM/yyyy;HH:mm", CultureInfo.InvariantCulture) & ";" & tipe & ";" & lokasiFile & ";" & isi
     End Function
 
-    Private Shared Sub SetEvent(ByVal clock As SuperClock, ByVal t As DateTime, ByVal tipe As Integer, ByVal lokasiFile As String, ByVal isi As String)
+    Private Shared Sub Simpan(ByVal clock As SuperClock, ByVal t As DateTime, ByVal tipe As Integer, ByVal lokasiFile As String, ByVal isi As String)
         clock.setEvent(t.ToString("d/M/yyyy", CultureInfo.InvariantCulture), t.ToString("HH:mm", CultureInfo.InvariantCulture), tipe, isi, lokasiFile)
     End Sub
 
@@ -115,12 +115,12 @@ Public Class SuperClockTests
         Using form = Tampilkan()
             Dim clock = Jam(form)
             Dim pertama = New DateTime(2099, 3, 5, 9, 5, 0), kedua = New DateTime(2099, 12, 15, 10, 30, 0), ketiga = New DateTime(2099, 12, 31, 23, 59, 0)
-            SetEvent(clock, pertama, 3, "", "satu")
-            SetEvent(clock, kedua, 4, "/tmp/dua.txt", "dua")
+            Simpan(clock, pertama, 3, "", "satu")
+            Simpan(clock, kedua, 4, "/tmp/dua.txt", "dua")
             Assert.Equal({Acara(pertama, 3, "", "satu"), Acara(kedua, 4, "/tmp/dua.txt", "dua")}, clock.getEvent())
 
             clock.clearEvent(0)
-            SetEvent(clock, ketiga, 3, "", "tiga")
+            Simpan(clock, ketiga, 3, "", "tiga")
             Assert.Equal({Acara(kedua, 4, "/tmp/dua.txt", "dua"), Acara(ketiga, 3, "", "tiga")}, clock.getEvent())
         End Using
     End Sub
@@ -137,10 +137,10 @@ Public Class SuperClockTests
         Dim pesan As New List(Of String)
         Using form = Tampilkan(), penjawab = JawabPesan(pesan)
             Dim clock = Jam(form)
-            SetEvent(clock, nanti, 3, "", "nanti")
-            SetEvent(clock, lewat, 3, "", "lewat")
-            SetEvent(clock, berikut, 4, Path.GetFullPath("buka.sh"), "buka")
-            SetEvent(clock, berikut, 1, "", "mati")
+            Simpan(clock, nanti, 3, "", "nanti")
+            Simpan(clock, lewat, 3, "", "lewat")
+            Simpan(clock, berikut, 4, Path.GetFullPath("buka.sh"), "buka")
+            Simpan(clock, berikut, 1, "", "mati")
 
             PompaSampai(Function() pesan.Count = 2 AndAlso File.Exists("dibuka.txt"), 70000)
             ' The shutdown event asks whether to cancel; the answer Yes runs abort.
