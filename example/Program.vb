@@ -8,7 +8,7 @@ Public Module Program
 
     Public Function BuatForm(ByVal args As String()) As Form
         Dim form As New Form()
-        Dim clock As New ClassLibrary11.SuperClock(New System.ComponentModel.Container())
+        Dim clock As New ClassLibrary11.SuperClock()
         If args.Length > 0 Then
             clock.Clock_Type = [Enum].Parse(GetType(ClassLibrary11.SuperClock.JenisJam), args(0), True)
         End If
