@@ -34,6 +34,25 @@ Public Class SuperClockTests
     End Sub
 
     <Fact>
+    Public Sub WithoutTheDataFolderTheClockIsCreatedAndRunsPastTheMinute()
+        Dim asal = Directory.GetCurrentDirectory()
+        Dim kosong = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Directory.SetCurrentDirectory(kosong)
+        Try
+            Using form = Tampilkan("Analog")
+                Dim clock = Jam(form)
+                Dim menit = Now.AddMinutes(1)
+                ' The ticks after second 0 look for the event list that is not there.
+                PompaSampai(Function() Now > New DateTime(menit.Year, menit.Month, menit.Day, menit.Hour, menit.Minute, 2), 65000)
+                Assert.True(Putih(Titik(clock, 45, 180)), "face")
+            End Using
+        Finally
+            Directory.SetCurrentDirectory(asal)
+            Directory.Delete(kosong, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DigitalTypeTakesThePlaceOfTheAnalogClockAtItsSize()
         Using form = Tampilkan("Analog", "Small")
             Dim clock = Jam(form)

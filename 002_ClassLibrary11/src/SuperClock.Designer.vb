@@ -31,12 +31,12 @@ Partial Public Class SuperClock
         '
         path = "C:\SuperClock"
         Process.Start("attrib", "-r -s -h " & Chr(34) & path & "\db.txt" & Chr(34))
-        MinuteP = New Bitmap(path & "\minute.bmp")
-        SecondP = New Bitmap(path & "\second.bmp")
-        HourP = New Bitmap(path & "\hour.bmp")
-        CenterP = New Bitmap(path & "\center.bmp")
-        BgImageP = New Bitmap(path & "\Jam.bmp")
-        BgImageDigital = New Bitmap(path & "\DigitalClock.bmp")
+        MinuteP = loadImage(path & "\minute.bmp")
+        SecondP = loadImage(path & "\second.bmp")
+        HourP = loadImage(path & "\hour.bmp")
+        CenterP = loadImage(path & "\center.bmp")
+        BgImageP = loadImage(path & "\Jam.bmp")
+        BgImageDigital = loadImage(path & "\DigitalClock.bmp")
 
         Me.Timer1.Enabled = True
         Me.Timer1.Interval = 1000

@@ -10,21 +10,21 @@ Partial Public Class SuperClock
     Private path As String = "C:\SuperClock"
 
     Public MinuteP, SecondP, HourP, CenterP, BgImageP As Bitmap
-    Public LargeSecondP As New Bitmap(path & "\large1.bmp")
-    Public LargeMinuteP As New Bitmap(path & "\large2.bmp")
-    Public LargeHourP As New Bitmap(path & "\large3.bmp")
-    Public LargeBgImageP As New Bitmap(path & "\large4.bmp")
-    Public LargeCenterP As New Bitmap(path & "\large5.bmp")
-    Public MediumSecondP As New Bitmap(path & "\medium1.bmp")
-    Public MediumMinuteP As New Bitmap(path & "\medium2.bmp")
-    Public MediumHourP As New Bitmap(path & "\medium3.bmp")
-    Public MediumBgImageP As New Bitmap(path & "\medium4.bmp")
-    Public MediumCenterP As New Bitmap(path & "\medium5.bmp")
-    Public SmallSecondP As New Bitmap(path & "\small1.bmp")
-    Public SmallMinuteP As New Bitmap(path & "\small2.bmp")
-    Public SmallHourP As New Bitmap(path & "\small3.bmp")
-    Public SmallBgImageP As New Bitmap(path & "\small4.bmp")
-    Public SmallCenterP As New Bitmap(path & "\small5.bmp")
+    Public LargeSecondP As Bitmap = loadImage(path & "\large1.bmp")
+    Public LargeMinuteP As Bitmap = loadImage(path & "\large2.bmp")
+    Public LargeHourP As Bitmap = loadImage(path & "\large3.bmp")
+    Public LargeBgImageP As Bitmap = loadImage(path & "\large4.bmp")
+    Public LargeCenterP As Bitmap = loadImage(path & "\large5.bmp")
+    Public MediumSecondP As Bitmap = loadImage(path & "\medium1.bmp")
+    Public MediumMinuteP As Bitmap = loadImage(path & "\medium2.bmp")
+    Public MediumHourP As Bitmap = loadImage(path & "\medium3.bmp")
+    Public MediumBgImageP As Bitmap = loadImage(path & "\medium4.bmp")
+    Public MediumCenterP As Bitmap = loadImage(path & "\medium5.bmp")
+    Public SmallSecondP As Bitmap = loadImage(path & "\small1.bmp")
+    Public SmallMinuteP As Bitmap = loadImage(path & "\small2.bmp")
+    Public SmallHourP As Bitmap = loadImage(path & "\small3.bmp")
+    Public SmallBgImageP As Bitmap = loadImage(path & "\small4.bmp")
+    Public SmallCenterP As Bitmap = loadImage(path & "\small5.bmp")
     Public BgImageDigital As Bitmap
     Private TMPIMG As New Bitmap(376, 376)
     Private Graph As Graphics = Graphics.FromImage(TMPIMG)
@@ -62,7 +62,7 @@ Partial Public Class SuperClock
 
     Private Sub Timer1_Tick1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim secarah As Integer
-        If Now.Second.ToString = "0" Then
+        If Now.Second.ToString = "0" AndAlso File.Exists(path & "\db.txt") Then
             Dim stepp As Integer = 1
 
             Using parser As New FileIO.TextFieldParser(path & "\db.txt")
@@ -193,6 +193,16 @@ Partial Public Class SuperClock
         AnalogClock1.Image = CType(TMPIMG, Image)
     End Sub
 
+
+    ''' <summary>
+    ''' The image in lokasiFile, or a blank one of the clock's full size where the file is missing.
+    ''' </summary>
+    Private Function loadImage(ByVal lokasiFile As String) As Bitmap
+        If File.Exists(lokasiFile) Then
+            Return New Bitmap(lokasiFile)
+        End If
+        Return New Bitmap(376, 376)
+    End Function
 
     Public Sub UkuranAnalog(ByVal Value As Integer)
         If Value = 1 Then
