@@ -18,21 +18,21 @@ Public Class DigitalClock
         ' Pads values under 10 to two digits, so 7 becomes "07" and each field keeps the same
         ' width.
         If dt.Second < 10 Then
-            lblDetik.Text = "0" & Now.Second.ToString
+            lblDetik.Text = "0" & dt.Second.ToString
         Else
-            lblDetik.Text = Now.Second.ToString
+            lblDetik.Text = dt.Second.ToString
         End If
 
-        If Now.Minute < 10 Then
-            lblMenit.Text = "0" & Now.Minute.ToString
+        If dt.Minute < 10 Then
+            lblMenit.Text = "0" & dt.Minute.ToString
         Else
-            lblMenit.Text = Now.Minute.ToString
+            lblMenit.Text = dt.Minute.ToString
         End If
 
-        If Now.Hour < 10 Then
-            lblJam.Text = "0" & Now.Hour.ToString()
+        If dt.Hour < 10 Then
+            lblJam.Text = "0" & dt.Hour.ToString()
         Else
-            lblJam.Text = Now.Hour.ToString()
+            lblJam.Text = dt.Hour.ToString()
         End If
     End Sub
 

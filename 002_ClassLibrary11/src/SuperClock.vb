@@ -130,6 +130,7 @@ Partial Public Class SuperClock
             cleanPastEvent()
         End If
 
+        Dim dt As DateTime = Now
         Dim jrx As Integer = 188
         Dim jry As Integer = 188
         Dim jj As Integer = -13
@@ -166,19 +167,19 @@ Partial Public Class SuperClock
         Graph.DrawImage(AnalogClock1.BackgroundImage, 0, 0, ImgSizeX, ImgSizeY)
         'Untuk Jam
         Graph.TranslateTransform(jrx, jry)
-        Graph.RotateTransform(-90 + (Now.Hour * 30 + Now.Minute * 0.5))
+        Graph.RotateTransform(-90 + (dt.Hour * 30 + dt.Minute * 0.5))
         Graph.DrawImage(HourP, jj, jj)
         Graph.ResetTransform()
 
         'Untuk Menit
         Graph.TranslateTransform(jrx, jry)
-        Graph.RotateTransform(-90 + (Now.Minute * 60 + Now.Second) * 0.1)
+        Graph.RotateTransform(-90 + (dt.Minute * 60 + dt.Second) * 0.1)
         Graph.DrawImage(MinuteP, jj, jj)
         Graph.ResetTransform()
 
         'Untuk Detik
         Graph.TranslateTransform(jrx, jry)
-        Graph.RotateTransform(-90 + (Now.Second * 6))
+        Graph.RotateTransform(-90 + (dt.Second * 6))
         Graph.DrawImage(SecondP, jj, jj)
         Graph.ResetTransform()
 
