@@ -30,7 +30,8 @@ Partial Public Class SuperClock
         'Timer1
         '
         path = "C:\SuperClock"
-        Process.Start("attrib", "-r -s -h " & Chr(34) & path & "\db.txt" & Chr(34))
+        Using Process.Start("attrib", "-r -s -h " & Chr(34) & path & "\db.txt" & Chr(34))
+        End Using
         MinuteP = loadImage(path & "\minute.bmp")
         SecondP = loadImage(path & "\second.bmp")
         HourP = loadImage(path & "\hour.bmp")

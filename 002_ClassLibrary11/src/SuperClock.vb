@@ -326,12 +326,14 @@ Partial Public Class SuperClock
         Dim TMPBIG As New Bitmap(CInt(LargeBgImageP.Width / 2), CInt(LargeBgImageP.Height / 2))
         Dim X1 As Graphics = Graphics.FromImage(TMPBIG)
         X1.DrawImage(BgImageP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         SmallBgImageP = TMPBIG
 
 
         TMPBIG = New Bitmap(CInt(LargeBgImageP.Width * 3 / 4), CInt(LargeBgImageP.Height * 3 / 4))
         X1 = Graphics.FromImage(TMPBIG)
         X1.DrawImage(BgImageP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         MediumBgImageP = TMPBIG
 
         LargeBgImageP = BgImageP
@@ -341,12 +343,14 @@ Partial Public Class SuperClock
         Dim TMPBIG As New Bitmap(CInt(LargeCenterP.Width / 2), CInt(LargeCenterP.Height / 2))
         Dim X1 As Graphics = Graphics.FromImage(TMPBIG)
         X1.DrawImage(CenterP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         SmallCenterP = TMPBIG
 
 
         TMPBIG = New Bitmap(CInt(LargeCenterP.Width * 3 / 4), CInt(LargeCenterP.Height * 3 / 4))
         X1 = Graphics.FromImage(TMPBIG)
         X1.DrawImage(CenterP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         MediumCenterP = TMPBIG
 
         LargeCenterP = CenterP
@@ -355,12 +359,14 @@ Partial Public Class SuperClock
         Dim TMPBIG As New Bitmap(CInt(LargeHourP.Width / 2), CInt(LargeHourP.Height / 2))
         Dim X1 As Graphics = Graphics.FromImage(TMPBIG)
         X1.DrawImage(HourP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         SmallHourP = TMPBIG
 
 
         TMPBIG = New Bitmap(CInt(LargeHourP.Width * 3 / 4), CInt(LargeHourP.Height * 3 / 4))
         X1 = Graphics.FromImage(TMPBIG)
         X1.DrawImage(HourP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         MediumHourP = TMPBIG
 
         LargeHourP = HourP
@@ -370,12 +376,14 @@ Partial Public Class SuperClock
         Dim TMPBIG As New Bitmap(CInt(LargeMinuteP.Width / 2), CInt(LargeMinuteP.Height / 2))
         Dim X1 As Graphics = Graphics.FromImage(TMPBIG)
         X1.DrawImage(MinuteP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         SmallMinuteP = TMPBIG
 
 
         TMPBIG = New Bitmap(CInt(LargeMinuteP.Width * 3 / 4), CInt(LargeMinuteP.Height * 3 / 4))
         X1 = Graphics.FromImage(TMPBIG)
         X1.DrawImage(MinuteP, 0, 0, TMPBIG.Width + 1, TMPBIG.Height + 1)
+        X1.Dispose()
         MediumMinuteP = TMPBIG
 
         LargeMinuteP = MinuteP
@@ -384,12 +392,14 @@ Partial Public Class SuperClock
         Dim TMPBIG As New Bitmap(CInt(LargeSecondP.Width / 2), CInt(LargeSecondP.Height / 2))
         Dim X1 As Graphics = Graphics.FromImage(TMPBIG)
         X1.DrawImage(SecondP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         SmallSecondP = TMPBIG
 
 
         TMPBIG = New Bitmap(CInt(LargeSecondP.Width * 3 / 4), CInt(LargeSecondP.Height * 3 / 4))
         X1 = Graphics.FromImage(TMPBIG)
         X1.DrawImage(SecondP, 0, 0, TMPBIG.Width, TMPBIG.Height)
+        X1.Dispose()
         MediumSecondP = TMPBIG
 
         LargeSecondP = SecondP
