@@ -93,6 +93,7 @@ Partial Public Class SuperClock
                                     Try
                                         Process.Start(field)
                                     Catch ex As System.Exception
+                                        MsgBox(field & ": " & ex.Message)
                                     End Try
                                 End If
                                 stepp = stepp + 1
