@@ -60,8 +60,8 @@ Partial Public Class SuperClock
 
     End Sub
 
-    Private Sub Timer1_Tick1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim secarah As Integer
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Dim tipe As Integer
         If Now.Second.ToString = "0" AndAlso File.Exists(path & "\db.txt") Then
             Dim stepp As Integer = 1
 
@@ -74,22 +74,22 @@ Partial Public Class SuperClock
                         stepp = 1
                         For Each field As String In fields
                             If stepp = 5 Then
-                                If secarah = 1 Then
+                                If tipe = 1 Then
                                     shutdown()
                                     If MessageBox.Show("Mau dibatalkan?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                                         abort()
                                     End If
-                                ElseIf secarah = 2 Then
+                                ElseIf tipe = 2 Then
                                     restart()
                                     If MessageBox.Show("Mau dibatalkan?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                                         abort()
                                     End If
-                                ElseIf secarah = 3 Or secarah = 4 Then
+                                ElseIf tipe = 3 Or tipe = 4 Then
                                     MessageBox.Show(field)
                                 End If
                             End If
                             If stepp = 4 Then
-                                If secarah = 4 Then
+                                If tipe = 4 Then
                                     Try
                                         Process.Start(field)
                                     Catch ex As System.Exception
@@ -99,7 +99,7 @@ Partial Public Class SuperClock
                                 stepp = stepp + 1
                             End If
                             If stepp = 3 Then
-                                secarah = Convert.ToInt32(field)
+                                tipe = Convert.ToInt32(field)
                                 stepp = stepp + 1
                             End If
                             If stepp = 2 Then
