@@ -62,7 +62,7 @@ Partial Public Class SuperClock
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim tipe As Integer
-        If Now.Second.ToString = "0" AndAlso File.Exists(path & "\db.txt") Then
+        If Now.Second = 0 AndAlso File.Exists(path & "\db.txt") Then
             Dim stepp As Integer = 1
 
             Using parser As New FileIO.TextFieldParser(path & "\db.txt")
@@ -192,7 +192,7 @@ Partial Public Class SuperClock
 
         Me.BackgroundImage = Nothing
 
-        AnalogClock1.Image = CType(TMPIMG, Image)
+        AnalogClock1.Image = TMPIMG
     End Sub
 
 
@@ -493,12 +493,12 @@ Partial Public Class SuperClock
                     stepp = 1
                     For Each field As String In fields
                         If stepp = 2 Then
-                            If CInt(field.Substring(0, 2)) < CInt(Now.Hour.ToString) Then
+                            If CInt(field.Substring(0, 2)) < Now.Hour Then
                                 tampung(counterTampung) = counter0
                                 counterTampung = counterTampung + 1
                                 Exit For
-                            ElseIf CInt(field.Substring(0, 2)) = CInt(Now.Hour.ToString) Then
-                                If field.Substring(3, 2) <= CInt(Now.Minute.ToString) Then
+                            ElseIf CInt(field.Substring(0, 2)) = Now.Hour Then
+                                If field.Substring(3, 2) <= Now.Minute Then
                                     tampung(counterTampung) = counter0
                                     counterTampung = counterTampung + 1
                                     Exit For
@@ -510,21 +510,21 @@ Partial Public Class SuperClock
                             End If
                         End If
                         If stepp = 1 Then
-                            If CInt(field.Substring(6, 4)) < CInt(Now.Year.ToString) Then
+                            If CInt(field.Substring(6, 4)) < Now.Year Then
                                 tampung(counterTampung) = counter0
                                 counterTampung = counterTampung + 1
                                 Exit For
-                            ElseIf CInt(field.Substring(6, 4)) = CInt(Now.Year.ToString) Then
-                                If CInt(field.Substring(3, 2)) < CInt(Now.Month.ToString) Then
+                            ElseIf CInt(field.Substring(6, 4)) = Now.Year Then
+                                If CInt(field.Substring(3, 2)) < Now.Month Then
                                     tampung(counterTampung) = counter0
                                     counterTampung = counterTampung + 1
                                     Exit For
-                                ElseIf CInt(field.Substring(3, 2)) = CInt(Now.Month.ToString) Then
-                                    If CInt(field.Substring(0, 2)) < CInt(Now.Day.ToString) Then
+                                ElseIf CInt(field.Substring(3, 2)) = Now.Month Then
+                                    If CInt(field.Substring(0, 2)) < Now.Day Then
                                         tampung(counterTampung) = counter0
                                         counterTampung = counterTampung + 1
                                         Exit For
-                                    ElseIf CInt(field.Substring(0, 2)) = CInt(Now.Day.ToString) Then
+                                    ElseIf CInt(field.Substring(0, 2)) = Now.Day Then
                                         stepp = stepp + 1
                                     Else
                                         Exit For
@@ -547,7 +547,7 @@ Partial Public Class SuperClock
         End Using
 
         For i As Integer = 0 To counterTampung - 1
-            clearEvent(CInt(tampung(i)) - i)
+            clearEvent(tampung(i) - i)
         Next
     End Sub
     Public Sub clearBlankLines()
