@@ -159,9 +159,9 @@ Partial Public Class SuperClock
             jj2 = jj2 / 2
         End If
 
-        If jnsjam.ToString = "Analog" Then
+        If jnsjam = JenisJam.Analog Then
             Me.Size = New Size(ImgSizeX, ImgSizeY)
-        ElseIf jnsjam.ToString = "Digital" Then
+        ElseIf jnsjam = JenisJam.Digital Then
             DigitalClock1.Size = New Size(DigitalClock1.panjang, DigitalClock1.lebar)
             Me.Size = New Size(DigitalClock1.panjang, DigitalClock1.lebar)
         End If
@@ -289,11 +289,11 @@ Partial Public Class SuperClock
         End Get
         Set(ByVal value As JenisJam)
             jnsjam = value
-            If jnsjam.ToString = "Analog" Then
+            If jnsjam = JenisJam.Analog Then
                 Me.Controls.Remove(DigitalClock1)
                 Me.Controls.Add(AnalogClock1)
                 UkuranAnalog(ukuran)
-            ElseIf jnsjam.ToString = "Digital" Then
+            ElseIf jnsjam = JenisJam.Digital Then
                 Me.Controls.Remove(AnalogClock1)
                 Me.Controls.Add(DigitalClock1)
                 DigitalClock1.Ukuran = ukuran
@@ -308,16 +308,16 @@ Partial Public Class SuperClock
         End Get
         Set(ByVal value As UkuranJam)
             sizeJam = value
-            If sizeJam.ToString = "Small" Then
+            If sizeJam = UkuranJam.Small Then
                 ukuran = 3
-            ElseIf sizeJam.ToString = "Medium" Then
+            ElseIf sizeJam = UkuranJam.Medium Then
                 ukuran = 2
-            ElseIf sizeJam.ToString = "Large" Then
+            ElseIf sizeJam = UkuranJam.Large Then
                 ukuran = 1
             End If
-            If jnsjam.ToString = "Analog" Then
+            If jnsjam = JenisJam.Analog Then
                 UkuranAnalog(ukuran)
-            ElseIf jnsjam.ToString = "Digital" Then
+            ElseIf jnsjam = JenisJam.Digital Then
                 DigitalClock1.Ukuran = ukuran
             End If
 
