@@ -424,13 +424,13 @@ Partial Public Class SuperClock
         Return String.Concat(Arrtime)
     End Function
     Public Function getDate() As String
-        Dim Arrtime(4) As String
-        Arrtime(0) = Now.Day
-        Arrtime(1) = "/"
-        Arrtime(2) = Now.Month
-        Arrtime(3) = "/"
-        Arrtime(4) = Now.Year
-        Return String.Concat(Arrtime)
+        Dim Arrdate(4) As String
+        Arrdate(0) = Now.Day
+        Arrdate(1) = "/"
+        Arrdate(2) = Now.Month
+        Arrdate(3) = "/"
+        Arrdate(4) = Now.Year
+        Return String.Concat(Arrdate)
     End Function
     Public Sub setEvent(ByVal tanggal As String, ByVal waktu As String, ByVal tipe As Integer, ByVal isi As String, ByVal lokasiFile As String)
         If tanggal.Substring(1, 1) = "/" Then
